@@ -1,0 +1,32 @@
+using System.Reflection;
+using System.Runtime.InteropServices;
+using System.Runtime.CompilerServices;
+using Inventor;
+
+namespace Inventor
+{
+    [ComImport]
+    [Guid("70109AA0-63C1-11D2-B78B-0060B0EC020B")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeIdentifier]
+    [DefaultMember("Type")]
+    public interface Application
+    {
+
+        [DispId((int)0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+
+        [DispId((int)50331922)]
+        ApplicationEvents ApplicationEvents { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331922)][return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId((int)50331982)]
+        FileManager FileManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331982)][return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId((int)50331949)]
+        CommandManager CommandManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331949)][return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId((int)50331990)]
+        UserInterfaceManager UserInterfaceManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331990)][return: MarshalAs(UnmanagedType.Interface)] get; }
+    }
+
+}

@@ -1,0 +1,23 @@
+using System.Reflection;
+using System.Runtime.InteropServices;
+using System.Runtime.CompilerServices;
+using Inventor;
+
+namespace Inventor
+{
+    [ComImport]
+    [Guid("E3571299-DB40-11D2-B783-0060B0F159EF")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeIdentifier]
+    [DefaultMember("Type")]
+    public interface ApplicationAddInSite
+    {
+
+        [DispId((int)0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+
+        [DispId((int)50336769)]
+        Application Application { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50336769)][return: MarshalAs(UnmanagedType.Interface)] get; }
+    }
+
+}

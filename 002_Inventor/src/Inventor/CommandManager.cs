@@ -1,0 +1,22 @@
+using System.Reflection;
+using System.Runtime.InteropServices;
+using System.Runtime.CompilerServices;
+using Inventor;
+
+namespace Inventor
+{
+    [ComImport]
+    [Guid("9C88D3A9-C3EB-11D3-B79E-0060B0F159EF")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeIdentifier]
+    [DefaultMember("Type")]
+    public interface CommandManager
+    {
+        [DispId((int)0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+
+        [DispId((int)50344733)]
+        ControlDefinitions ControlDefinitions { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50344733)][return: MarshalAs(UnmanagedType.Interface)] get; }
+    }
+
+}

@@ -1,0 +1,26 @@
+using System.Reflection;
+using System.Runtime.InteropServices;
+using System.Runtime.CompilerServices;
+using Inventor;
+
+namespace Inventor
+{
+    [ComImport]
+    [Guid("70109AA1-63C1-11D2-B78B-0060B0EC020B")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeIdentifier]
+    [DefaultMember("Type")]
+    public interface Document
+    {
+
+        [DispId((int)0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+
+        [DispId((int)50332172)]
+        DocumentTypeEnum DocumentType { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50332172)] get; }
+
+        [DispId((int)50332191)]
+        PropertySets PropertySets { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50332191)][return: MarshalAs(UnmanagedType.Interface)] get; }
+    }
+
+}

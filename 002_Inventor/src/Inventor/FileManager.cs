@@ -1,0 +1,22 @@
+using System.Reflection;
+using System.Runtime.InteropServices;
+using System.Runtime.CompilerServices;
+using Inventor;
+
+namespace Inventor
+{
+    [ComImport]
+    [Guid("B00506C6-BEB7-47F6-8B1B-A5CB5DCD09B3")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeIdentifier]
+    [DefaultMember("Type")]
+    public interface FileManager
+    {
+        [DispId((int)0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50378257)]
+        bool IsInventorDWG([In, MarshalAs(UnmanagedType.BStr)] string FullFileName);
+    }
+
+}
