@@ -27,7 +27,7 @@ Public Class Main_Dialog
 
     Public Sub Form_Main_Dialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Temp_Pth = "C:\ProgramData\AlreRo"
+        Temp_Pth = Environment.GetEnvironmentVariable("ProgramData") & "\AlreRo"
         Temp_Txt = Temp_Pth + "\AlreRo Project.list"
 
         New_Lst = False
@@ -322,7 +322,7 @@ Public Class Main_Dialog
 
         ' The list file is written from the ListView rows, so whatever order is displayed (after
         ' Up/Down moves) is the order saved.
-        Dim sw As New System.IO.StreamWriter("C:\ProgramData\AlreRo\AlreRo Project.list")
+        Dim sw As New System.IO.StreamWriter(Environment.GetEnvironmentVariable("ProgramData") & "\AlreRo\AlreRo Project.list")
 
         For Each line In Project_List.Items
             sw.WriteLine(line.SubItems.Item(1).Text)

@@ -154,12 +154,14 @@ Public Module My_AutoCAD_Code
                     ' A missing key is written with a placeholder, so later reads always find both
                     ' properties.
                     If kwFound = False Then
+                        Keyword = "Not Linked to a Project"
                         ct.Add("DC Project Name", "Not Linked to a Project")
                         ' Changes to the property table only take effect once the builder's result
                         ' is assigned back to SummaryInfo.
                         mydoc.Database.SummaryInfo = custominfobuilder.ToDatabaseSummaryInfo
                     End If
                     If kpFound = False Then
+                        Keypath = "Not Linked to a Project"
                         ct.Add("DC Project Path", "Not Linked to a Project")
                         mydoc.Database.SummaryInfo = custominfobuilder.ToDatabaseSummaryInfo
                     End If
@@ -235,7 +237,7 @@ Public Module My_AutoCAD_Code
                     If acLyrTbl.Has("*IDW_BlockReferenceLayer") = True Then
                         ' Setting Temp_Msg_A to "Stop Msg" suppresses this warning.
                         If Temp_Msg_A <> "Stop Msg" Then
-                            Optional_Msg("AlreRo for AutoCAD cannot use Inventor.dwg")
+                            My_Central_Code.Optional_Msg("AlreRo for AutoCAD cannot use Inventor.dwg")
                         End If
                     End If
                     acTrans.Commit()

@@ -216,7 +216,7 @@ Module My_Central_Code
     End Sub
 
     Public Sub Get_Reg_Set(ByRef App As String)
-        Temp_pth = "C:\ProgramData\AlreRo\en_AU"
+        Temp_pth = Environment.GetEnvironmentVariable("ProgramData") & "\AlreRo\en_AU"
         ' The file name comes from the character code of App's first character, so "A" reads
         ' "65dcrf.dll". File_It writes the same name.
         Temp_Reg = (Temp_pth & "\" & Asc(App).ToString() & "dcrf.dll")
@@ -774,7 +774,7 @@ Module My_Central_Code
     End Sub
 
     Public Sub Save_Rego()
-        Temp_pth = "C:\ProgramData\AlreRo\en_AU"
+        Temp_pth = Environment.GetEnvironmentVariable("ProgramData") & "\AlreRo\en_AU"
         If Not FileIO.FileSystem.DirectoryExists(Temp_pth) Then FileIO.FileSystem.CreateDirectory(Temp_pth)
         ' Positions 5-6 equal to "18" write the licence for every listed application. Otherwise
         ' only the current one is written.
@@ -794,14 +794,14 @@ Module My_Central_Code
     ''' start-up.
     ''' </summary>
     Public Sub File_It(ByVal Lic As String, ByVal Ver As String)
-        Temp_pth = "C:\ProgramData\AlreRo\" + Lic
+        Temp_pth = Environment.GetEnvironmentVariable("ProgramData") & "\AlreRo\" + Lic
         Dim userwrite As New StreamWriter(Temp_pth, False)
         userwrite.WriteLine(Usr_Cont)
         userwrite.WriteLine(Usr_Mail)
         userwrite.WriteLine(Usr_Name)
         userwrite.WriteLine(Usr_Code)
         userwrite.Close()
-        Temp_pth = "C:\ProgramData\AlreRo\en_AU\" + Asc(Ver).ToString() + "dcrf.dll"
+        Temp_pth = Environment.GetEnvironmentVariable("ProgramData") & "\AlreRo\en_AU\" + Asc(Ver).ToString() + "dcrf.dll"
         Dim regwrite As New StreamWriter(Temp_pth, False)
         regwrite.WriteLine(Usr_Cont)
         regwrite.WriteLine(Usr_Mail)

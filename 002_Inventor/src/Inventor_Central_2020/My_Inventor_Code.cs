@@ -91,10 +91,12 @@ namespace Inventor_Central_2020
                 // Set_Keyword_I always find both names.
                 if (Key_Chk == false)
                 {
+                    My_Central_Code.Keyword = "Not Linked to a Project";
                     Dwg_Set.Add("Not Linked to a Project", "DC Project Name");
                 }
                 if (Path_Chk == false)
                 {
+                    My_Central_Code.Keypath = "Not Linked to a Project";
                     Dwg_Set.Add("Not Linked to a Project", "DC Project Path");
                 }
             }

@@ -1,0 +1,7 @@
+namespace Inventor
+{
+    public interface CommandControl
+    {
+        ControlDefinition ControlDefinition { get; }
+    }
+}

@@ -1,0 +1,8 @@
+namespace Inventor
+{
+    public interface ControlDefinition
+    {
+        string DisplayName { get; }
+        string InternalName { get; }
+    }
+}

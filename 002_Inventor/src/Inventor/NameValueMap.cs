@@ -1,0 +1,7 @@
+namespace Inventor
+{
+    public interface NameValueMap
+    {
+        int Count { get; }
+    }
+}

@@ -1,0 +1,8 @@
+namespace Inventor
+{
+    public interface Property
+    {
+        string Name { get; }
+        object Value { get; set; }
+    }
+}

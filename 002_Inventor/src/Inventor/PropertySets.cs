@@ -1,0 +1,9 @@
+using System.Collections;
+
+namespace Inventor
+{
+    public interface PropertySets : IEnumerable
+    {
+        PropertySet this[object Index] { get; }
+    }
+}

@@ -1,0 +1,7 @@
+namespace Inventor
+{
+    public interface Ribbon
+    {
+        RibbonTabs RibbonTabs { get; }
+    }
+}

@@ -1,0 +1,8 @@
+namespace Inventor
+{
+    public interface RibbonPanel
+    {
+        string DisplayName { get; }
+        CommandControls CommandControls { get; }
+    }
+}

@@ -1,0 +1,7 @@
+namespace Inventor
+{
+    public interface RibbonTab
+    {
+        RibbonPanels RibbonPanels { get; }
+    }
+}

@@ -1,0 +1,9 @@
+using System.Collections;
+
+namespace Inventor
+{
+    public interface RibbonTabs : IEnumerable
+    {
+        RibbonTab this[object Index] { get; }
+    }
+}

@@ -1,0 +1,9 @@
+using System.Collections;
+
+namespace Inventor
+{
+    public interface Ribbons : IEnumerable
+    {
+        Ribbon this[object Index] { get; }
+    }
+}

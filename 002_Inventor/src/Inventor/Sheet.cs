@@ -1,0 +1,8 @@
+namespace Inventor
+{
+    public interface Sheet
+    {
+        string Name { get; }
+        TitleBlock TitleBlock { get; }
+    }
+}

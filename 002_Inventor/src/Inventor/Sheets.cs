@@ -1,0 +1,9 @@
+using System.Collections;
+
+namespace Inventor
+{
+    public interface Sheets : IEnumerable
+    {
+        int Count { get; }
+    }
+}

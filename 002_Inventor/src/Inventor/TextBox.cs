@@ -1,0 +1,8 @@
+namespace Inventor
+{
+    public interface TextBox
+    {
+        string Text { get; }
+        string FormattedText { get; }
+    }
+}

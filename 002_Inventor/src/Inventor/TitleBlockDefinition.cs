@@ -1,0 +1,8 @@
+namespace Inventor
+{
+    public interface TitleBlockDefinition
+    {
+        string Name { get; }
+        DrawingSketch Sketch { get; }
+    }
+}

@@ -1,0 +1,9 @@
+using System.Collections;
+
+namespace Inventor
+{
+    public interface TitleBlockDefinitions : IEnumerable
+    {
+        int Count { get; }
+    }
+}

@@ -1,0 +1,9 @@
+namespace Inventor
+{
+    public interface Transaction
+    {
+        string DisplayName { get; }
+        void End();
+        void Abort();
+    }
+}

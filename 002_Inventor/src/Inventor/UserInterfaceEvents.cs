@@ -1,0 +1,7 @@
+namespace Inventor
+{
+    public interface UserInterfaceEvents
+    {
+        event UserInterfaceEventsSink_OnResetRibbonInterfaceEventHandler OnResetRibbonInterface;
+    }
+}

@@ -1,0 +1,4 @@
+namespace Inventor
+{
+    public delegate void UserInterfaceEventsSink_OnResetRibbonInterfaceEventHandler(NameValueMap Context);
+}

@@ -1,0 +1,8 @@
+namespace Inventor
+{
+    public interface UserInterfaceManager
+    {
+        Ribbons Ribbons { get; }
+        UserInterfaceEvents UserInterfaceEvents { get; }
+    }
+}

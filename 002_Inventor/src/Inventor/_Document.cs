@@ -1,0 +1,7 @@
+namespace Inventor
+{
+    public interface _Document
+    {
+        string FullFileName { get; }
+    }
+}
