@@ -1,0 +1,75 @@
+Imports System.Collections.Concurrent
+Imports System.Diagnostics
+Imports System.Text
+Imports System.Threading
+
+''' <summary>
+''' Runs UI steps on one thread kept for the tests. Each modal dialog a step opens is written to
+''' the step's log and gets the next of the step's answers (Screen's actions), or is closed when
+''' none are left.
+''' </summary>
+Public Module UI
+    Private ReadOnly Steps As New BlockingCollection(Of Action)
+    Private Worker As Thread
+    Private Pending As New Queue(Of String)
+    Private ReadOnly Log As New StringBuilder
+
+    Public Function Run(work As Action, ParamArray answers As String()) As String
+        If Worker Is Nothing Then
+            Worker = New Thread(Sub()
+                                    Screen.Dialogs.Watch(Function(f) If(Pending.Count > 0, Pending.Dequeue(), Nothing),
+                                                         Sub(t) Log.AppendLine(t))
+                                    For Each s In Steps.GetConsumingEnumerable()
+                                        s()
+                                    Next
+                                End Sub)
+            Worker.SetApartmentState(ApartmentState.STA)
+            Worker.IsBackground = True
+            Worker.Start()
+        End If
+        Dim done As New ManualResetEventSlim
+        Dim err As Exception = Nothing
+        Log.Clear()
+        Pending = New Queue(Of String)(answers)
+        Steps.Add(Sub()
+                      Try
+                          work()
+                      Catch ex As Exception
+                          err = ex
+                      Finally
+                          done.Set()
+                      End Try
+                  End Sub)
+        If Not done.Wait(60000) Then Throw New TimeoutException(Log.ToString())
+        If err IsNot Nothing Then Throw New Exception(err.Message & vbLf & Log.ToString(), err)
+        Return Log.ToString()
+    End Function
+End Module
+
+''' <summary>Fresh folders for UserProfile and ProgramData, and the hosts' runners started as users start them.</summary>
+Public Module Machine
+    Public ReadOnly Win64 As String = AppDomain.CurrentDomain.BaseDirectory
+    Public ReadOnly Examples As String = Path.GetFullPath(Path.Combine(Win64, "..", "Examples"))
+
+    Public Function Fresh() As String
+        Dim root = Path.Combine(Path.GetTempPath(), "alrero-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("UserProfile", Directory.CreateDirectory(Path.Combine(root, "User")).FullName)
+        Environment.SetEnvironmentVariable("ProgramData", Directory.CreateDirectory(Path.Combine(root, "ProgramData")).FullName)
+        Return root
+    End Function
+
+    ''' <summary>Starts a host's runner on the given files and types the script into it.</summary>
+    Public Function RunHost(host As String, script As String, ParamArray files As String()) As String
+        Dim args = """" & Path.Combine(Win64, host & ".exe") & """ " & String.Join(" ", files.Select(Function(f) """" & f & """"))
+        Dim psi As New ProcessStartInfo("mono", args) With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using p = Process.Start(psi)
+            Dim err = p.StandardError.ReadToEndAsync()
+            p.StandardInput.Write(script.Replace(vbCrLf, vbLf))
+            p.StandardInput.Close()
+            Dim output = p.StandardOutput.ReadToEnd()
+            If Not p.WaitForExit(120000) Then p.Kill()
+            Return output & err.Result
+        End Using
+    End Function
+End Module
