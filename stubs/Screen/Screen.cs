@@ -20,7 +20,7 @@ namespace Screen
     public static class Dialogs
     {
         private static Timer timer;
-        private static bool busy;
+        private static readonly HashSet<Form> acting = new HashSet<Form>();
         private static Form shown;
 
         /// <summary>Starts watching for modal dialogs on this (the UI) thread.</summary>
@@ -31,18 +31,23 @@ namespace Screen
             timer.Tick += (s, e) =>
             {
                 var form = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible);
-                if (busy || form == null) return;
-                busy = true;
-                try
+                // An action may open another dialog; that one is answered while the first waits.
+                if (form == null || acting.Contains(form)) return;
+                if (form != shown) show(Describe(form));
+                shown = form;
+                var action = answer(form);
+                acting.Add(form);
+                // Run after this tick: a timer does not tick again inside its own handler.
+                form.BeginInvoke((Action)(() =>
                 {
-                    if (form != shown) show(Describe(form));
-                    shown = form;
-                    var action = answer(form);
-                    if (action == null) form.Close();
-                    else show(Act(form, action));
-                }
-                catch (Exception ex) { show("! " + ex.Message); }
-                finally { busy = false; }
+                    try
+                    {
+                        if (action == null) form.Close();
+                        else show(Act(form, action));
+                    }
+                    catch (Exception ex) { show("! " + (ex.InnerException ?? ex).Message); }
+                    finally { acting.Remove(form); }
+                }));
             };
             timer.Start();
         }

@@ -437,6 +437,8 @@ Module My_Central_Code
     ''' runs only if the project enables auto-load, and all error messages are suppressed.
     ''' </summary>
     Public Sub Update_TitleBlock(ByVal Auto_Trig As Boolean)
+        ' The hosts' title block code reads the module field, so it is given the parameter's value.
+        My_Central_Code.Auto_Trig = Auto_Trig
         If Excel_Obj Is Nothing Then
             Call Error_Msg("AlreRo needs Office ® Excel ® to be installed.")
         Else
