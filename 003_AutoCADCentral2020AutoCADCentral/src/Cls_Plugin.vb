@@ -28,6 +28,12 @@ Public Class MyPlugin
         End Try
         My_AutoCAD_Code.AddHandlers()
 
+        ' Drawings opened before any command is typed are updated as "A", so the host is set here too.
+        My_Central_Code.Current_App = "A"
+        My_Central_Code.Foot_Print()
+        Dim acad_A As String = "A"
+        My_Central_Code.Get_Reg_Set(acad_A)
+
         ' Launch Excel
         Try
             ' Failure is swallowed, so Excel_Obj stays unset when Excel cannot be started.

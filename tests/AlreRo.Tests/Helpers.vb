@@ -73,3 +73,34 @@ Public Module Machine
         End Using
     End Function
 End Module
+
+''' <summary>Projects and drawings made for a test, in the folders Fresh gives.</summary>
+Public Module Work
+    ''' <summary>
+    ''' Writes project file "Test Project.dcp" in %UserProfile%\Jobs beside a copy of the register
+    ''' template, and returns its link (name, path) as a drawing stores it.
+    ''' </summary>
+    Public Function Project(autoLoad As Boolean) As String()
+        Dim folder = Path.Combine(Environment.GetEnvironmentVariable("UserProfile"), "Jobs")
+        Directory.CreateDirectory(folder)
+        File.Copy(Path.Combine(Examples, "_DC Register Template.xlsm"), Path.Combine(folder, "Register.xlsm"), True)
+        File.WriteAllLines(Path.Combine(folder, "Test Project.dcp"),
+                           {"%UserProfile%\Jobs", "Register.xlsm", "AlreRo Data Entry", "AlreRo Title Block", autoLoad.ToString(), "UserProfile", "True"})
+        Return {"Test Project.dcp", "%UserProfile%\Jobs"}
+    End Function
+
+    ''' <summary>Writes a stand-in file; lines use "|" where the format has tabs.</summary>
+    Public Function Drawing(name As String, ParamArray lines As String()) As String
+        Dim file = Path.Combine(Environment.GetEnvironmentVariable("UserProfile"), name)
+        IO.File.WriteAllLines(file, lines.Select(Function(l) l.Replace("|", vbTab)))
+        Return file
+    End Function
+
+    Public ReadOnly TitleBlock As String() = {"BLOCK|AlreRo Title Block", "ATTDEF|DWGNO|Drawing Number", "ATTDEF|TITLE|Drawing Title",
+                                              "ATTDEF|Revision|Rev", "ATTDEF|DATE|Date", "ATTDEF|DRAWN|Drawn By"}
+
+    Public Function Insert(ParamArray values As String()) As String()
+        Dim tags = {"DWGNO", "TITLE", "Revision", "DATE", "DRAWN"}
+        Return {"INSERT|AlreRo Title Block"}.Concat(tags.Select(Function(t, i) "ATTRIB|" & t & "|" & If(i < values.Length, values(i), ""))).ToArray()
+    End Function
+End Module
