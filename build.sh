@@ -4,7 +4,8 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 b() { dotnet build "$@" -nologo -v q -clp:ErrorsOnly; }
-# 1. The central library as a reference assembly: metadata only.
+# 1. The central library as a reference assembly: metadata only (its WMI stand-in first).
+b stubs/System.Management/System.Management.csproj
 b 001_AlreRo2020/src/AlreRo2020.vbproj -p:RefOnly=true
 # 2. The add-ins and the hosts' stand-ins against it.
 b 002_Inventor/src/Inventor_Central_2020.csproj

@@ -11,7 +11,7 @@ using System.Linq;
 
 namespace Autodesk.Revit.DB
 {
-    internal static class ProjectFile
+    public static class ProjectFile
     {
         public static Document Read(string path)
         {
