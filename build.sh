@@ -3,7 +3,7 @@
 # The central library and the add-ins call each other, so the build has three steps.
 set -euo pipefail
 cd "$(dirname "$0")"
-b() { dotnet build "$@" -nologo -v q -clp:ErrorsOnly; }
+b() { dotnet build "$@" -nologo -v q -clp:"ErrorsOnly;NoSummary"; }
 # 1. The central library as a reference assembly: metadata only (its WMI stand-in first).
 b stubs/System.Management/System.Management.csproj
 b 001_AlreRo2020/src/AlreRo2020.vbproj -p:RefOnly=true
