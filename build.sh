@@ -11,6 +11,7 @@ b 001_AlreRo2020/src/AlreRo2020.vbproj -p:RefOnly=true
 b 002_Inventor/src/Inventor_Central_2020.csproj
 b 003_AutoCADCentral2020AutoCADCentral/src/AutoCADCentral2020AutoCADCentral.vbproj
 b 004_RevitCentral2020/src/RevitCentral2020.vbproj
+b stubs/Inventor/Inventor.csproj
 b stubs/Revit/Revit.csproj
 # 3. The central library in full, against the add-ins.
 b 001_AlreRo2020/src/AlreRo2020.vbproj

@@ -8,7 +8,6 @@ namespace Inventor
     [ComImport]
     [Guid("70109AA0-63C1-11D2-B78B-0060B0EC020B")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     [DefaultMember("Type")]
     public interface Application
     {

@@ -7,7 +7,6 @@ namespace Inventor
     [ComImport]
     [Guid("E3571293-DB40-11D2-B783-0060B0F159EF")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     public interface ApplicationAddInServer
     {
         [DispId((int)50336257)]

@@ -8,7 +8,6 @@ namespace Inventor
     [ComImport]
     [Guid("E3571299-DB40-11D2-B783-0060B0F159EF")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     [DefaultMember("Type")]
     public interface ApplicationAddInSite
     {

@@ -9,7 +9,6 @@ namespace Inventor
     [ComImport]
     [Guid("DE07F599-C9C0-4843-8EFE-D5083EBEFB1D")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     public interface CommandControls : IEnumerable
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]

@@ -8,7 +8,6 @@ namespace Inventor
     [ComImport]
     [Guid("9C88D3A9-C3EB-11D3-B79E-0060B0F159EF")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     [DefaultMember("Type")]
     public interface CommandManager
     {

@@ -9,7 +9,6 @@ namespace Inventor
     [ComImport]
     [Guid("B9D982C4-3FFF-4796-AD6D-C6D1F16D7BA9")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     public interface ControlDefinitions : IEnumerable
     {
         [DispId((int)0)]

@@ -8,7 +8,6 @@ namespace Inventor
     [ComImport]
     [Guid("1644E1D5-9BD5-11D5-8DF7-0010B541CAA8")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     [DefaultMember("Type")]
     public interface DrawingSketch
     {

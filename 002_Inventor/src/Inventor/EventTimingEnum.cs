@@ -4,7 +4,6 @@ using Inventor;
 namespace Inventor
 {
 
-    [TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.EventTimingEnum")]
     [Guid("0B18EEF4-8293-11D2-B770-0060B0F159EF")]
     public enum EventTimingEnum
     {

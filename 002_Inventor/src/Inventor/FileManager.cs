@@ -8,7 +8,6 @@ namespace Inventor
     [ComImport]
     [Guid("B00506C6-BEB7-47F6-8B1B-A5CB5DCD09B3")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeIdentifier]
     [DefaultMember("Type")]
     public interface FileManager
     {
