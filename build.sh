@@ -17,4 +17,5 @@ b stubs/Revit/Revit.csproj
 b 001_AlreRo2020/src/AlreRo2020.vbproj
 [ "${1:-}" = "--no-test" ] && exit 0
 b tests/AlreRo.Tests/AlreRo.Tests.vbproj
+b tests/Inventor.Tests/Inventor.Tests.csproj
 ./run.sh test

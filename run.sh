@@ -19,7 +19,7 @@ esac
 # The xunit console's summary, summed up as one plain closing line.
 log="$(mktemp)"
 set +e; "${cmd[@]}" 2>&1 | tee "$log"; rc=${PIPESTATUS[0]}; set -e
-grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' "$log" | tr -dc '0-9,\n' |
+grep -o 'Total: *[0-9]*, Errors: *[0-9]*, Failed: *[0-9]*, Skipped: *[0-9]*' "$log" | tr -dc '0-9,\n' |
   awk -F, '{t+=$1; e+=$2; f+=$3; s+=$4} END {print t-e-f-s " passed, " f+e " failed, " s " skipped"}'
 rm -f "$log"
 exit $rc
