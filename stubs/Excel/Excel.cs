@@ -78,7 +78,6 @@ namespace ExcelStandIn
                 Sheets.Add(new Worksheet(Path.GetFileNameWithoutExtension(path), rows));
                 return;
             }
-            System.Text.Encoding.RegisterProvider(System.Text.CodePagesEncodingProvider.Instance);
             using (var stream = File.Open(path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
             using (var reader = ExcelReaderFactory.CreateReader(stream))
             {

@@ -140,6 +140,7 @@ Public Class AutoCADTests
         Dim shown = UI.Run(Sub() My_AutoCAD_Code.Check_Block_Exists_A("AlreRo Title Block"), "click CheckBox1", "click No_2")
         Assert.True(My_Central_Code.Chk_Block)
         Assert.Contains("AlreRo for AutoCAD cannot use Inventor.dwg", shown)
+        Assert.Equal("Stop Msg", My_Central_Code.Temp_Msg_A)
         shown = UI.Run(Sub() My_AutoCAD_Code.Check_Block_Exists_A("Other Block"))
         Assert.False(My_Central_Code.Chk_Block)
         Assert.Equal("", shown)
