@@ -2,6 +2,7 @@
 // is showing, it writes what the dialog shows and does what it is told, one action a line:
 //   click NAME          a button, check box or menu item, by name or text
 //   set NAME=TEXT       a text box's text
+//   type TEXT           the text of the field that has the focus
 //   left|right NAME N   a mouse press on row N (from 0) of a list view
 //   tab NAME N          a tab control's page
 //   look                writes the dialog again
@@ -62,7 +63,7 @@ namespace Screen
                 {
                     case Button b: text.Append("  button " + b.Name + ": " + b.Text + "\n"); break;
                     case CheckBox k: text.Append("  check " + k.Name + " [" + (k.Checked ? "x" : " ") + "] " + k.Text + "\n"); break;
-                    case TextBoxBase t: text.Append("  field " + t.Name + " = " + t.Text + "\n"); break;
+                    case Control t when t is TextBoxBase || t is ComboBox: text.Append("  field " + t.Name + " = " + t.Text + "\n"); break;
                     case Label l when l.Text.Trim() != "": text.Append("  " + l.Text.Replace("\r", "").Replace("\n", " ") + "\n"); break;
                     case TabControl tc: text.Append("  tabs " + tc.Name + ": " + string.Join(" | ", tc.TabPages.Cast<TabPage>().Select(p => p.Text)) + " (" + tc.SelectedIndex + ")\n"); break;
                     case ListView lv:
@@ -91,6 +92,9 @@ namespace Screen
                     var eq = rest.IndexOf('=');
                     Find(form, rest.Substring(0, eq)).Text = rest.Substring(eq + 1);
                     return "";
+                case "type":
+                    (Controls(form).FirstOrDefault(c => c.Focused && (c is TextBoxBase || c is ComboBox)) ?? throw new ArgumentException("no field has the focus")).Text = rest;
+                    return "";
                 case "tab":
                     var parts = rest.Split(' ');
                     ((TabControl)Find(form, parts[0])).SelectedIndex = int.Parse(parts[1]);
@@ -99,7 +103,11 @@ namespace Screen
                 case "right":
                     var row = rest.Split(' ');
                     var list = (ListView)Find(form, row[0]);
-                    var bounds = list.Items[int.Parse(row[1])].Bounds;
+                    var item = list.Items[int.Parse(row[1])];
+                    var bounds = item.Bounds;
+                    // As a press on the row does: the list takes the focus, and the row too.
+                    list.Focus();
+                    item.Focused = true;
                     Invoke(list, "OnMouseDown", new MouseEventArgs(words[0] == "left" ? MouseButtons.Left : MouseButtons.Right, 1, bounds.X + 2, bounds.Y + bounds.Height / 2, 0));
                     return "";
                 case "click":
