@@ -39,15 +39,6 @@ Public Class AutoCADTests
         Return found
     End Function
 
-    Private Shared Function Unlicensed() As String
-        Dim root = Fresh()
-        My_Central_Code.Current_App = "A"
-        My_Central_Code.Foot_Print()
-        My_Central_Code.Get_Reg_Set("A")
-        My_Central_Code.Excel_Obj = CreateObject("Excel.Application")
-        Return root
-    End Function
-
     ' ---- jobs, through the runner ----
 
     <Fact>
@@ -148,7 +139,7 @@ Public Class AutoCADTests
 
     <Fact>
     Public Sub Title_block_update_lists_each_layout_in_tab_order_and_aborts_unlicensed()
-        Unlicensed()
+        Host("A")
         Dim link = Project(False)
         Dim doc = Core.Application.DocumentManager.Open(Linked("Drawing Sheet Name... Rules.dwg", link,
             {"LAYOUT|Model|0"}.Concat(Insert()) _
@@ -169,7 +160,7 @@ Public Class AutoCADTests
 
     <Fact>
     Public Sub Opening_updates_only_linked_auto_load_drawings_that_are_not_Inventor_drawings()
-        Unlicensed()
+        Host("A")
         Core.Application.DocumentManager.Open(Linked("Drawing Sheet Name... Idw.dwg", Project(True), {"LAYER|*IDW_BlockReferenceLayer", "LAYOUT|Model|0", "LAYOUT|0006-MEC-00-002|1"}.Concat(Insert()).ToArray()))
         Assert.Equal("", UI.Run(Sub() My_AutoCAD_Code.OpenDrawingEvent(Nothing, EventArgs.Empty)))
         Core.Application.DocumentManager.Open(Method2(Project(False)))
@@ -180,7 +171,7 @@ Public Class AutoCADTests
 
     <Fact>
     Public Sub Quitting_closes_the_register_and_quits_Excel()
-        Unlicensed()
+        Host("A")
         Dim excel = CType(My_Central_Code.Excel_Obj, ExcelStandIn.ExcelApplication)
         My_Central_Code.Excel_Pth = Path.Combine(Examples, "_DC Register Template.xlsm")
         My_Central_Code.Check_Sheet_Exists("AlreRo Data Entry")

@@ -6,11 +6,7 @@ Public Class DialogTests
 
     ''' <summary>A fresh machine, unlicensed, with a linked Revit project open (no host dialogs).</summary>
     Private Shared Function Start() As String
-        Dim root = Fresh()
-        My_Central_Code.Current_App = "R"
-        My_Central_Code.Foot_Print()
-        My_Central_Code.Get_Reg_Set("R")
-        My_Central_Code.Excel_Obj = CreateObject("Excel.Application")
+        Dim root = Host("R")
         Revit_Central_2020.Revit_Code_2020.Rvt_Doc = Autodesk.Revit.DB.ProjectFile.Read(
             Drawing("p.rvt", "PARAM|DC Project Name|", "PARAM|DC Project Path|", "TITLEBLOCK|AlreRo Title Block|Drawing Number"))
         Return root

@@ -58,6 +58,16 @@ Public Module Machine
         Return root
     End Function
 
+    ''' <summary>A fresh machine where the library runs for the host, unlicensed, with Excel started.</summary>
+    Public Function Host(app As String) As String
+        Dim root = Fresh()
+        AlreRo_2020.AlreRo_2020.My_Central_Code.Current_App = app
+        AlreRo_2020.AlreRo_2020.My_Central_Code.Foot_Print()
+        AlreRo_2020.AlreRo_2020.My_Central_Code.Get_Reg_Set(app)
+        AlreRo_2020.AlreRo_2020.My_Central_Code.Excel_Obj = CreateObject("Excel.Application")
+        Return root
+    End Function
+
     ''' <summary>Starts a host's runner on the given files and types the script into it.</summary>
     Public Function RunHost(host As String, script As String, ParamArray files As String()) As String
         Dim args = """" & Path.Combine(Win64, host & ".exe") & """ " & String.Join(" ", files.Select(Function(f) """" & f & """"))

@@ -57,11 +57,7 @@ Public Class RevitTests
 
     <Fact>
     Public Sub Title_block_update_gives_each_sheet_its_action_and_rolls_back_unlicensed()
-        Fresh()
-        My_Central_Code.Current_App = "R"
-        My_Central_Code.Foot_Print()
-        My_Central_Code.Get_Reg_Set("R")
-        My_Central_Code.Excel_Obj = CreateObject("Excel.Application")
+        Host("R")
         Dim link = Project(False)
         Dim doc = ProjectFile.Read(Drawing("Drawing Sheet Name... Rules.rvt", "PARAM|DC Project Name|" & link(0), "PARAM|DC Project Path|" & link(1), Types,
             "TITLEBLOCK|Other Block|Drawing Number",

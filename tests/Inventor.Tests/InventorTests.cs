@@ -102,12 +102,7 @@ public class InventorTests
     [Fact]
     public void Title_block_update_lists_every_sheet_and_aborts_unlicensed()
     {
-        Machine.Fresh();
-        My_Central_Code.Current_App = "I";
-        My_Central_Code.Foot_Print();
-        var app_I = "I";
-        My_Central_Code.Get_Reg_Set(ref app_I);
-        My_Central_Code.Excel_Obj = Microsoft.VisualBasic.Interaction.CreateObject("Excel.Application");
+        Machine.Host("I");
         App.ActiveDocument = InventorStandIn.DrawingFile.Read(Linked("Drawing Sheet Name... Rules.idw", Work.Project(false),
             "SHEET|0006-MEC-00-002:1", "TITLEBLOCK|AlreRo Title Block", "RESULT|Drawing Title|Pump Details",
             "SHEET|0006-MEC-00-003:2",
