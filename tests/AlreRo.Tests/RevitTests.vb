@@ -43,6 +43,10 @@ Public Class RevitTests
     <Fact>
     Public Sub Keywords_read_as_not_linked_until_set()
         Fresh()
+        Revit_Code_2020.Rvt_Doc = ProjectFile.Read(Drawing("Bare.rvt", Types))
+        My_Central_Code.Keyword = "stale.dcp"
+        Revit_Code_2020.Get_Keyword_R()
+        Assert.Equal("Not Linked to a Project", My_Central_Code.Keyword)
         Revit_Code_2020.Rvt_Doc = ProjectFile.Read(Method2("", ""))
         Revit_Code_2020.Get_Keyword_R()
         Assert.Equal({"Not Linked to a Project", "Not Linked to a Project"}, {My_Central_Code.Keyword, My_Central_Code.Keypath})

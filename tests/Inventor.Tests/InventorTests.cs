@@ -46,9 +46,12 @@ public class InventorTests
     {
         Machine.Fresh();
         var idw = Linked("Drawing Sheet Name... Method 2.idw", Work.Project(true), "SHEET|0006-MEC-00-002:1", "TITLEBLOCK|AlreRo Title Block");
+        var dwg = Linked("Drawing Sheet Name... Method 2.dwg", Work.Project(true), "SHEET|0006-MEC-00-003:1", "TITLEBLOCK|AlreRo Title Block");
         var autocad = Path.Combine(Machine.Examples, "_DC Autocad Template 1.dwg");
-        var shown = Machine.RunHost("Inventor", "OPEN " + idw + "\nclick No_1\nOPEN " + autocad + "\nclick CheckBox1\nclick No_2\nOPEN " + autocad + "\nQUIT\n");
+        var shown = Machine.RunHost("Inventor", "OPEN " + idw + "\nclick No_1\nOPEN " + dwg + "\nclick No_1\nOPEN " + autocad +
+                                                "\nclick CheckBox1\nclick No_2\nOPEN " + autocad + "\nQUIT\n");
         Assert.Contains("1 | 0006-MEC-00-002 | Text Revisions Made = 5", shown);
+        Assert.Contains("1 | 0006-MEC-00-003 | Text Revisions Made = 5", shown);
         Assert.Single(shown.Split(new[] { "AlreRo for Inventor cannot use AutoCAD.dwg" }, StringSplitOptions.None).Skip(1));
     }
 
