@@ -31,10 +31,7 @@ namespace Autodesk.AutoCAD.DatabaseServices
         internal virtual object State { get => null; set { } }
     }
 
-    public abstract class Entity : DBObject
-    {
-        public string Layer { get; set; } = "0";
-    }
+    public abstract class Entity : DBObject { }
 
     public class AttributeDefinition : Entity
     {
@@ -52,7 +49,6 @@ namespace Autodesk.AutoCAD.DatabaseServices
     public class AttributeCollection : IEnumerable
     {
         internal readonly List<ObjectId> Ids = new List<ObjectId>();
-        public int Count => Ids.Count;
         public IEnumerator GetEnumerator() => Ids.GetEnumerator();
     }
 

@@ -93,14 +93,6 @@ namespace Autodesk.AutoCAD.ApplicationServices
 
         public static event EventHandler Idle;
         public static event SystemVariableChangedEventHandler SystemVariableChanged;
-
-        internal static void RaiseIdle() => Idle?.Invoke(null, EventArgs.Empty);
-
-        internal static void SetSystemVariable(string name, object value)
-        {
-            Variables[name] = value;
-            SystemVariableChanged?.Invoke(null, new SystemVariableChangedEventArgs(name));
-        }
     }
 }
 
@@ -128,8 +120,6 @@ namespace Autodesk.AutoCAD.EditorInput
     public class Editor
     {
         public void WriteMessage(string message) => Console.Write(message);
-
-        public void WriteMessage(string format, params object[] args) => Console.Write(format, args);
 
         /// <summary>
         /// Asks on the runner's console: a number of objects selects them; an empty line or

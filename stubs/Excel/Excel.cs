@@ -64,13 +64,11 @@ namespace ExcelStandIn
     {
         private readonly Workbooks owner;
         public string Name { get; }
-        public string FullName { get; }
         public List<Worksheet> Sheets { get; } = new List<Worksheet>();
 
         internal Workbook(Workbooks owner, string path)
         {
             this.owner = owner;
-            FullName = path;
             Name = Path.GetFileName(path);
             if (Path.GetExtension(path).Equals(".csv", StringComparison.OrdinalIgnoreCase))
             {

@@ -38,7 +38,6 @@ namespace Autodesk.Revit.DB
         }
 
         public Definition Definition { get; }
-        public bool IsReadOnly => false;
         public string AsString() => value;
 
         /// <summary>Changes the value; only inside a started transaction, as in the host.</summary>
