@@ -1486,7 +1486,7 @@ Public Class Main_Dialog
         ' Example: with DirectoryPath C:\A\B\C, the parent is C:\A\B and the cut keeps C:\A\. The
         ' manual path becomes C:\A\Contents\Resources\DC Manual 2020\index.html.
         Temp_Txt = System.IO.Path.GetDirectoryName(My.Application.Info.DirectoryPath)
-        Temp_Txt = Mid(Temp_Txt, 1, InStrRev(Temp_Txt, "\")) + "Contents\Resources"
+        Temp_Txt = Mid(Temp_Txt, 1, InStrRev(Temp_Txt, IO.Path.DirectorySeparatorChar)) + "Contents\Resources"
         Temp_Txt += "\DC Manual 2020\index.html"
         System.Diagnostics.Process.Start(Temp_Txt)
 

@@ -1,7 +1,8 @@
 // Stand-in for the COM runtime's running-object table and object release, which Mono lacks:
 // Marshal.GetActiveObject is not implemented there, and ReleaseComObject/FinalReleaseComObject
 // throw on a managed object. A host registers its application object by ProgId; Install patches
-// those three Marshal members (with Harmony) to answer for registered and automation objects.
+// those three Marshal members (with Harmony) to answer for registered and automation objects,
+// and Process.Start for the Windows shell (Shell.cs).
 using System;
 using System.Collections.Generic;
 using System.Reflection;
@@ -37,6 +38,7 @@ namespace Com
             foreach (var name in new[] { nameof(Marshal.ReleaseComObject), nameof(Marshal.FinalReleaseComObject) })
                 harmony.Patch(typeof(Marshal).GetMethod(name, new[] { typeof(object) }),
                     prefix: new HarmonyMethod(self.GetMethod(nameof(Release), BindingFlags.NonPublic | BindingFlags.Static)));
+            Shell.Patch(harmony);
         }
 
         // Answers for a registered ProgId; otherwise fails as COM does when nothing is running.

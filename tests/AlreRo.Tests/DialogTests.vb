@@ -80,6 +80,15 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub C7_a_linked_drawing_opens_its_register_from_the_list_and_the_update_tab()
+        Dim root = Start()
+        Dim shown = UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 1", "left Project_List 0", "right Project_List 0", "click Link_Drawing",
+                           "right Project_List 0", "click List_Register", "tab TabControl1 0", "click Open_Register", "close")
+        Dim register = "Shell opens: " & Path.Combine(root, "User", "AlreRo", "AlreRo Register.xlsm")
+        Assert.Equal(2, shown.Split({register}, StringSplitOptions.None).Length - 1)
+    End Sub
+
+    <Fact>
     Public Sub C11_activation_checks_online_then_refuses_a_wrong_code()
         Start()
         Dim shown = UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 2", "click Button1", "click Yes_1", "close",
@@ -91,10 +100,18 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub C12_the_update_tab_reminds_of_the_trial()
+    Public Sub C12_the_update_tab_reminds_of_the_trial_and_the_help_tab_hands_its_pages_to_the_shell()
         Start()
-        Dim shown = UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 1", "tab TabControl1 0", "look", "close")
+        Dim shown = UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 1", "tab TabControl1 0", "look",
+                           "tab TabControl1 2", "click Button2", "click Registration", "click Load_Help_File", "close")
         Assert.Contains("Select 'HELP' then 'Go Register' for fully operational software. Reminder: 0", shown)
+        Assert.Contains("Shell opens: https://www.cad-tools.example/Privacy_Policy.html", shown)
+        Assert.Contains("Shell opens: https://www.cad-tools.example/register/new_rego.php?scn_local=" & My_Central_Code.Usr_Cont &
+                        "&sea_local=" & My_Central_Code.Usr_Mail & "&bun_local=" & My_Central_Code.Usr_Name & "&ccs_local=" &
+                        My_Central_Code.Lic_Type & "&typ_local=0&csd_local=", shown)
+        Dim manual = Path.GetFullPath(Path.Combine(Win64, "..", "Resources", "DC Manual 2020", "index.html"))
+        Assert.Contains("Shell opens: " & manual, shown)
+        Assert.True(File.Exists(manual))
     End Sub
 
     <Fact>

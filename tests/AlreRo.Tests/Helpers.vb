@@ -4,8 +4,8 @@ Imports System.Text
 Imports System.Threading
 
 ''' <summary>
-''' Runs UI steps on one thread kept for the tests. Each modal dialog a step opens is written to
-''' the step's log and gets the next of the step's answers (Screen's actions), or is closed when
+''' Runs UI steps on one thread kept for the tests. Each modal dialog a step opens, and what the
+''' step prints, is written to the step's log; each dialog gets the next of the step's answers (Screen's actions), or is closed when
 ''' none are left.
 ''' </summary>
 Public Module UI
@@ -32,11 +32,14 @@ Public Module UI
         Log.Clear()
         Pending = New Queue(Of String)(answers)
         Steps.Add(Sub()
+                      Dim out = Console.Out
+                      Console.SetOut(New StringWriter(Log))
                       Try
                           work()
                       Catch ex As Exception
                           err = ex
                       Finally
+                          Console.SetOut(out)
                           done.Set()
                       End Try
                   End Sub)
@@ -61,6 +64,7 @@ Public Module Machine
     ''' <summary>A fresh machine where the library runs for the host, unlicensed, with Excel started.</summary>
     Public Function Host(app As String) As String
         Dim root = Fresh()
+        Com.RunningObjects.Install()
         AlreRo_2020.AlreRo_2020.My_Central_Code.Current_App = app
         AlreRo_2020.AlreRo_2020.My_Central_Code.Foot_Print()
         AlreRo_2020.AlreRo_2020.My_Central_Code.Get_Reg_Set(app)

@@ -55,6 +55,15 @@ public class InventorTests
         Assert.Single(shown.Split(new[] { "AlreRo for Inventor cannot use AutoCAD.dwg" }, StringSplitOptions.None).Skip(1));
     }
 
+    [Fact]
+    public void I5_help_hands_the_help_page_to_the_shell()
+    {
+        Machine.Fresh();
+        var shown = Machine.RunHost("Inventor", "HELP\nQUIT\n");
+        Assert.Contains("Shell opens: " + Path.GetFullPath(Path.Combine(Machine.Win64, "..", "Help", "help.html")), shown);
+        Assert.Contains("HandlingCode kEventHandled", shown);
+    }
+
     // ---- rules, in this process ----
 
     [Fact]
