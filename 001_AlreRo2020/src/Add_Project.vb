@@ -61,8 +61,8 @@ Public Class Add_Project
             ' Only when the path begins with the variable's value is that prefix swapped for the
             ' variable name wrapped in percent signs. For example, a value of "D:\Work" (7 chars)
             ' and a path of "D:\Work\P1" give "%" & Mod_Pth & "%\P1", keeping up to 999 chars
-            ' after the prefix.
-            If My_Central_Code.Temp_Env = Mid(My_Central_Code.Temp_Path, 1, My_Central_Code.Temp_Env.Length) Then
+            ' after the prefix. A variable not set on this machine leaves the path as it is.
+            If My_Central_Code.Temp_Env IsNot Nothing AndAlso My_Central_Code.Temp_Env = Mid(My_Central_Code.Temp_Path, 1, My_Central_Code.Temp_Env.Length) Then
                 My_Central_Code.Temp_Path = "%" & My_Central_Code.Mod_Pth & "%" & Mid(My_Central_Code.Temp_Path, My_Central_Code.Temp_Env.Length + 1, 999)
                 My_Central_Code.Error_Msg("Changing your Path to suit the Multi-User Option")
                 TextBox10.Text = My_Central_Code.Temp_Path

@@ -19,8 +19,8 @@ Public Class Main_Dialog
 
     ''' <summary>
     ''' Path_List, Proj_List and the rows of Project_List are kept parallel: index i in each refers
-    ''' to the same project. Several handlers use Proj_List.Count as the index of the next row to be
-    ''' added.
+    ''' to the same project, until Up/Down moves a row. Several handlers use Proj_List.Count as the
+    ''' index of the next row to be added.
     ''' </summary>
     Public Path_List As List(Of String) = New List(Of String)
     Public Proj_List As List(Of String) = New List(Of String)
@@ -790,8 +790,15 @@ Public Class Main_Dialog
 
         Temp_Idx = Project_List.FocusedItem.Index
 
-        Proj_List.Remove(Project_List.Items(Temp_Idx).SubItems.Item(1).Text)
-        Path_List.Remove(Project_List.Items(Temp_Idx).SubItems.Item(2).Text)
+        ' The name and path are removed as a pair: another entry may share either, and Up/Down
+        ' move rows without reordering the lists.
+        For i = 0 To Proj_List.Count - 1
+            If Proj_List(i) = Project_List.Items(Temp_Idx).SubItems.Item(1).Text And Path_List(i) = Project_List.Items(Temp_Idx).SubItems.Item(2).Text Then
+                Proj_List.RemoveAt(i)
+                Path_List.RemoveAt(i)
+                Exit For
+            End If
+        Next
 
         Project_List.Items(Temp_Idx).Remove()
 
@@ -1497,12 +1504,10 @@ Public Class Main_Dialog
     ''' </summary>
     Public Async Function MakeRequestAsync(ByVal url As String) As Task(Of String)
         Dim theString As String
-        Dim client As HttpClient
-        Dim response As HttpResponseMessage
 
-        client = New HttpClient
-        response = Await client.GetAsync(url)
-        theString = Await response.Content.ReadAsStringAsync
+        Using client As New HttpClient, response As HttpResponseMessage = Await client.GetAsync(url)
+            theString = Await response.Content.ReadAsStringAsync
+        End Using
         Return theString
     End Function
 

@@ -47,12 +47,13 @@ Public Class CentralTests
     Public Sub Project_names_are_padded_cleaned_and_given_the_dcp_extension()
         Dim names As New List(Of String)
         Dim shown = UI.Run(Sub()
-                               For Each n In {"Plant", "Plant.DCP", "Pl/an/t1.", "ab", "", " Plant"}
+                               For Each n In {"Plant", "Plant.DCP", "Pl/an/t1.", "ab///", "ab", "", " Plant"}
                                    names.Add(My_Central_Code.IsProjNameValid(n))
                                Next
                            End Sub)
-        Assert.Equal({"Plant.dcp", "Plant.dcp", "Plant1.dcp", "ab---", "Test Project.dcp", "Test Project.dcp"}, names)
-        Assert.Equal({"All illegal Characters will be Removed from Name", "Project Name must be at least five characters long",
+        Assert.Equal({"Plant.dcp", "Plant.dcp", "Plant1.dcp", "ab.dcp", "ab---", "Test Project.dcp", "Test Project.dcp"}, names)
+        Assert.Equal({"All illegal Characters will be Removed from Name", "All illegal Characters will be Removed from Name",
+                      "Project Name must be at least five characters long",
                       "Invalid Project Name. Try similar to below example", "Invalid Project Name. Try similar to below example"},
                      Messages(shown))
     End Sub

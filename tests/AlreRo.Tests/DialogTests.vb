@@ -55,8 +55,21 @@ Public Class DialogTests
         Assert.Equal({"AlreRo Default.dcp", "%UserProfile%\AlreRo", "Mill Project.dcp", "%UserProfile%\Mill"}, List(root))
         UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 1", "right Project_List 1", "click Item_Up", "click Button3")
         Assert.Equal("Mill Project.dcp", List(root)(0))
-        UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 1", "right Project_List 1", "click Delete_frList")
+        ' A deleted entry that shares its folder with an earlier one leaves the other pairs as they were.
+        shown = UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 1",
+                       "click Addto_List", "set TextBox8=Pump Project", "set TextBox10=%UserProfile%\Mill", "click Save_Add",
+                       "right Project_List 2", "click Delete_frList",
+                       "click Addto_List", "set TextBox8=Mill Project.dcp", "set TextBox10=%UserProfile%\Mill", "click Save_Add", "close",
+                       "right Project_List 1", "click Delete_frList")
+        Assert.Contains("The Project and Path already exist in your List !", shown)
         Assert.Equal({"Mill Project.dcp", "%UserProfile%\Mill"}, List(root))
+        ' A multi-user project whose prefix variable is not set on this machine is added as it is.
+        Dim folder = Directory.CreateDirectory(Path.Combine(root, "User", "Shared")).FullName
+        File.WriteAllLines(Path.Combine(folder, "Shared Project.dcp"), {"%PROJECTS%\Jobs", "Register.xlsm", "AlreRo Data Entry", "AlreRo Title Block", "False", "PROJECTS", "True"})
+        shown = UI.Run(Sub() My_Central_Code.On_Dialog(), "tab TabControl1 1",
+                       "click Addto_List", "set TextBox8=Shared Project", "set TextBox10=" & folder, "click Save_Add")
+        Assert.DoesNotContain("! ", shown)
+        Assert.Equal({"Mill Project.dcp", "%UserProfile%\Mill", "Shared Project.dcp", folder}, List(root))
     End Sub
 
     <Fact>

@@ -53,7 +53,7 @@ Module My_Central_Code
                 If Mid(name, name.Length, 1) = "." Then name = Mid(name, 1, name.Length - 1)
                 If name.Length < i Then Call Error_Msg("All illegal Characters will be Removed from Name")
                 i = name.Length
-                Temp_Txt = Mid(name, i - 3, 4)
+                Temp_Txt = Mid(name, Math.Max(i - 3, 1), 4)
                 ' An existing extension is removed case-insensitively so "Plant.DCP" becomes
                 ' "Plant.dcp" and not "Plant.DCP.dcp".
                 If Temp_Txt.ToUpper = ".DCP" Then name = Mid(name, 1, name.Length - 4)
@@ -724,19 +724,22 @@ Module My_Central_Code
         By_Dialog = False
     End Sub
 
+    Private Copies As Integer
+
     ''' <summary>
-    ''' Overwrites an existing target and ignores copy errors. The source is relative to the parent
-    ''' of the add-in folder.
+    ''' Overwrites an existing target and counts copy errors in Copies for Give_Examples' report.
+    ''' The source is relative to the parent of the add-in folder.
     ''' </summary>
     Public Sub CopySample(ByVal example As String, ByVal copyto As String)
         Try
             FileIO.FileSystem.CopyFile(My.Application.Info.DirectoryPath & example, copyto, True)
         Catch ex As Exception
+            Copies += 1
         End Try
     End Sub
 
     Public Sub Give_Examples(ByVal Path As String)
-        Dim Copies As Integer = 0
+        Copies = 0
         Call Close_Reg_User()
         If Current_App = "A" Then
             If Not FileIO.FileSystem.DirectoryExists(Path & "\AlreRo\AutoCAD") Then FileIO.FileSystem.CreateDirectory(Path & "\AlreRo\AutoCAD")
