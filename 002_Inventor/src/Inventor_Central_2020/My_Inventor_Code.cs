@@ -159,8 +159,8 @@ namespace Inventor_Central_2020
 
             #region "Transactions"
             dynamic Trans_Mgr = ((dynamic)On_Draft_I).TransactionManager;
-            // The transaction is started before the try block; an exception inside it is caught
-            // and logged without End or Abort.
+            // The transaction is started before the try block; an exception inside it is caught,
+            // logged and the transaction aborted.
             Trans_I = Trans_Mgr.StartTransaction(Dwg_Doc, "my command");
             #endregion
 
@@ -296,6 +296,7 @@ namespace Inventor_Central_2020
             }
             catch (Exception ex)
             {
+                Trans_I.Abort();
                 My_Central_Code.Error_Msg("Error trying to make changes to the Title Block");
                 Console.WriteLine(
                     "\n" + ex.Message + "\n" +

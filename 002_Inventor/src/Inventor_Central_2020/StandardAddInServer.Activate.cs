@@ -6,6 +6,10 @@ namespace Inventor_Central_2020
 {
     public partial class StandardAddInServer
     {
+        // Kept so that Deactivate can unhook them.
+        private ApplicationEventsSink_OnOpenDocumentEventHandler _OnOpenDocument;
+        private ApplicationEventsSink_OnQuitEventHandler _OnQuit;
+
         /// <summary>
         ///     This method is called by Inventor when it loads the AddIn: it keeps the application,
         ///     hooks the events, makes the button and, on the first load, adds the ribbon panel.
@@ -16,13 +20,13 @@ namespace Inventor_Central_2020
 
             // The handlers take HandlingCode by ref; Inventor's delegates give it as out.
             _AppEvents = InventorApplication.ApplicationEvents;
-            _AppEvents.OnOpenDocument += (_Document DocumentObject, string FullDocumentName, EventTimingEnum BeforeOrAfter,
+            _AppEvents.OnOpenDocument += _OnOpenDocument = (_Document DocumentObject, string FullDocumentName, EventTimingEnum BeforeOrAfter,
                 NameValueMap Context, out HandlingCodeEnum HandlingCode) =>
             {
                 HandlingCode = HandlingCodeEnum.kEventNotHandled;
                 ApplicationEvents_OnOpenDocument(DocumentObject, FullDocumentName, BeforeOrAfter, Context, ref HandlingCode);
             };
-            _AppEvents.OnQuit += (EventTimingEnum BeforeOrAfter, NameValueMap Context, out HandlingCodeEnum HandlingCode) =>
+            _AppEvents.OnQuit += _OnQuit = (EventTimingEnum BeforeOrAfter, NameValueMap Context, out HandlingCodeEnum HandlingCode) =>
             {
                 HandlingCode = HandlingCodeEnum.kEventNotHandled;
                 ApplicationEvents_OnQuit(BeforeOrAfter, Context, ref HandlingCode);

@@ -59,7 +59,7 @@ namespace Inventor_Central_2020
                 }
                 else
                 {
-                    if (AlreRo_2020.AlreRo_2020.My_Central_Code.Temp_Msg_I != "Stop Msg")
+                    if (BeforeOrAfter == EventTimingEnum.kAfter && AlreRo_2020.AlreRo_2020.My_Central_Code.Temp_Msg_I != "Stop Msg")
                     {
                         AlreRo_2020.AlreRo_2020.My_Central_Code.Optional_Msg(
                             "AlreRo for Inventor cannot use AutoCAD.dwg");
@@ -82,6 +82,15 @@ namespace Inventor_Central_2020
         /// </summary>
         public void Deactivate()
         {
+            _AppEvents.OnOpenDocument -= _OnOpenDocument;
+            _AppEvents.OnQuit -= _OnQuit;
+            _UiEvents.OnResetRibbonInterface -= UiEvents_OnResetRibbonInterface;
+            _SampleButton.OnExecute -= SampleButton_OnExecute;
+            _SampleButton.OnHelp -= ButtonDefinition_OnHelp;
+            _AppEvents = null;
+            _UiEvents = null;
+            _SampleButton = null;
+            InventorApplication = null;
         }
 
         public object Automation
@@ -205,7 +214,7 @@ namespace Inventor_Central_2020
                     {
                         cbSizeOfStruct = Marshal.SizeOf(typeof(Icon));
                         picType = PICTYPE_ICON;
-                        hicon = icon.ToBitmap().GetHicon();
+                        using (var bitmap = icon.ToBitmap()) hicon = bitmap.GetHicon();
                     }
                 }
 
