@@ -408,6 +408,9 @@ Public Module My_AutoCAD_Code
         Catch ex As System.Exception
             Error_Msg("Error trying to make changes to the Title Block")
             Ed.WriteMessage(vbLf & ex.Message & vbLf & ex.StackTrace)
+        Finally
+            ' Disposing aborts the transaction unless it was committed.
+            tr.Dispose()
         End Try
     End Sub
 
