@@ -72,7 +72,10 @@ Public Module Machine
         Return root
     End Function
 
-    ''' <summary>Starts a host's runner on the given files and types the script into it.</summary>
+    ''' <summary>
+    ''' Starts a host's runner on the given files and types the script into it; returns what it wrote to
+    ''' stderr (exceptions, or a platform warning such as X's locale one) before what it showed on stdout.
+    ''' </summary>
     Public Function RunHost(host As String, script As String, ParamArray files As String()) As String
         Dim args = """" & Path.Combine(Win64, host & ".exe") & """ " & String.Join(" ", files.Select(Function(f) """" & f & """"))
         Dim psi As New ProcessStartInfo("mono", args) With {
@@ -83,7 +86,7 @@ Public Module Machine
             p.StandardInput.Close()
             Dim output = p.StandardOutput.ReadToEnd()
             If Not p.WaitForExit(120000) Then p.Kill()
-            Return output & err.Result
+            Return err.Result & output
         End Using
     End Function
 End Module
