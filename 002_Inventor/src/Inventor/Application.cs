@@ -12,20 +12,20 @@ namespace Inventor
     public interface Application
     {
 
-        [DispId((int)0)]
-        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+        [DispId(0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0)] get; }
 
-        [DispId((int)50331922)]
-        ApplicationEvents ApplicationEvents { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331922)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(50331922)]
+        ApplicationEvents ApplicationEvents { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50331922)][return: MarshalAs(UnmanagedType.Interface)] get; }
 
-        [DispId((int)50331982)]
-        FileManager FileManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331982)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(50331982)]
+        FileManager FileManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50331982)][return: MarshalAs(UnmanagedType.Interface)] get; }
 
-        [DispId((int)50331949)]
-        CommandManager CommandManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331949)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(50331949)]
+        CommandManager CommandManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50331949)][return: MarshalAs(UnmanagedType.Interface)] get; }
 
-        [DispId((int)50331990)]
-        UserInterfaceManager UserInterfaceManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50331990)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(50331990)]
+        UserInterfaceManager UserInterfaceManager { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50331990)][return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
 }

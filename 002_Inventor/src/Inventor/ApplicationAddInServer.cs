@@ -9,20 +9,20 @@ namespace Inventor
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ApplicationAddInServer
     {
-        [DispId((int)50336257)]
+        [DispId(50336257)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Activate([In, MarshalAs(UnmanagedType.Interface)] ApplicationAddInSite AddInSiteObject, [In] bool FirstTime);
 
-        [DispId((int)50336258)]
+        [DispId(50336258)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Deactivate();
 
-        [DispId((int)50336259)]
+        [DispId(50336259)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void ExecuteCommand([In] int CommandID);
 
-        [DispId((int)50336260)]
-        object Automation { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50336260)][return: MarshalAs(UnmanagedType.IDispatch)] get; }
+        [DispId(50336260)]
+        object Automation { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50336260)][return: MarshalAs(UnmanagedType.IDispatch)] get; }
     }
 
 }

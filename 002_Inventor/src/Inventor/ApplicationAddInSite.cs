@@ -12,11 +12,11 @@ namespace Inventor
     public interface ApplicationAddInSite
     {
 
-        [DispId((int)0)]
-        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+        [DispId(0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0)] get; }
 
-        [DispId((int)50336769)]
-        Application Application { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50336769)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(50336769)]
+        Application Application { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50336769)][return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
 }

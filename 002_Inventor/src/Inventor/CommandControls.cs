@@ -12,12 +12,12 @@ namespace Inventor
     public interface CommandControls : IEnumerable
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        [DispId((int)50425601)]
+        [DispId(50425601)]
         [return: MarshalAs(UnmanagedType.Interface)]
         CommandControl AddButton([In, MarshalAs(UnmanagedType.Interface)] ButtonDefinition ButtonDefinition, [In] bool UseLargeIcon = false, [In] bool ShowText = true, [In, MarshalAs(UnmanagedType.BStr)] string TargetControlInternalName = "", [In] bool InsertBeforeTargetControl = false);
 
-        [DispId((int)0)]
-        CommandControl this[[In, MarshalAs(UnmanagedType.Struct)] object Index] { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(0)]
+        CommandControl this[[In, MarshalAs(UnmanagedType.Struct)] object Index] { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0)][return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
 }

@@ -11,11 +11,11 @@ namespace Inventor
     [DefaultMember("Type")]
     public interface CommandManager
     {
-        [DispId((int)0)]
-        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+        [DispId(0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0)] get; }
 
-        [DispId((int)50344733)]
-        ControlDefinitions ControlDefinitions { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50344733)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(50344733)]
+        ControlDefinitions ControlDefinitions { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50344733)][return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
 }

@@ -11,11 +11,11 @@ namespace Inventor
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ControlDefinitions : IEnumerable
     {
-        [DispId((int)0)]
-        ControlDefinition this[[In, MarshalAs(UnmanagedType.Struct)] object Index] { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(0)]
+        ControlDefinition this[[In, MarshalAs(UnmanagedType.Struct)] object Index] { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0)][return: MarshalAs(UnmanagedType.Interface)] get; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        [DispId((int)50371330)]
+        [DispId(50371330)]
         [return: MarshalAs(UnmanagedType.Interface)]
         ButtonDefinition AddButtonDefinition([In, MarshalAs(UnmanagedType.BStr)] string DisplayName, [In, MarshalAs(UnmanagedType.BStr)] string InternalName, [In] CommandTypesEnum Classification, [In, Optional, MarshalAs(UnmanagedType.Struct)] object ClientId, [In, Optional, DefaultParameterValue(""), MarshalAs(UnmanagedType.BStr)] string DescriptionText, [In, Optional, DefaultParameterValue(""), MarshalAs(UnmanagedType.BStr)] string ToolTipText, [In, Optional, MarshalAs(UnmanagedType.Struct)] object StandardIcon, [In, Optional, MarshalAs(UnmanagedType.Struct)] object LargeIcon, [In] ButtonDisplayEnum ButtonDisplay = ButtonDisplayEnum.kDisplayTextInLearningMode);
     }

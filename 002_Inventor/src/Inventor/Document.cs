@@ -12,14 +12,14 @@ namespace Inventor
     public interface Document
     {
 
-        [DispId((int)0)]
-        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+        [DispId(0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0)] get; }
 
-        [DispId((int)50332172)]
-        DocumentTypeEnum DocumentType { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50332172)] get; }
+        [DispId(50332172)]
+        DocumentTypeEnum DocumentType { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50332172)] get; }
 
-        [DispId((int)50332191)]
-        PropertySets PropertySets { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)50332191)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(50332191)]
+        PropertySets PropertySets { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(50332191)][return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
 }

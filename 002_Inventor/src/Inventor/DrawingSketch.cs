@@ -11,11 +11,11 @@ namespace Inventor
     [DefaultMember("Type")]
     public interface DrawingSketch
     {
-        [DispId((int)0)]
-        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)0)] get; }
+        [DispId(0)]
+        ObjectTypeEnum Type { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0)] get; }
 
-        [DispId((int)83890716)]
-        TextBoxes TextBoxes { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId((int)83890716)][return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(83890716)]
+        TextBoxes TextBoxes { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(83890716)][return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
 }
