@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Inventor;
-using Microsoft.VisualBasic;
 using System.IO;
 using System.Diagnostics;
 using System.Runtime.InteropServices;
@@ -53,7 +52,7 @@ namespace Inventor_Central_2020
             Inventor.TitleBlockDefinitions Blockdef = ((dynamic)On_Draft_I).ActiveDocument.TitleBlockDefinitions;
             foreach (Inventor.TitleBlockDefinition TitleBloc in Blockdef)
             {
-                if (Interaction.IIf(TitleBloc.Name == BN, "A", "B").ToString() == "A")
+                if (TitleBloc.Name == BN)
                     My_Central_Code.Chk_Block = true;
             }
         }
@@ -75,7 +74,7 @@ namespace Inventor_Central_2020
                 foreach (dynamic Kws in Dwg_Set)
                 {
                     // When a name appears more than once, the last match wins.
-                    if (Interaction.IIf(Kws.Name == "DC Project Name", "1", "0").ToString() == "1")
+                    if (Kws.Name == "DC Project Name")
                     {
                         Key_Chk = true;
                         My_Central_Code.Keyword = Kws.Value.ToString();
@@ -118,13 +117,13 @@ namespace Inventor_Central_2020
                 // fail.
                 foreach (dynamic Kws in Dwg_Set)
                 {
-                    if (Interaction.IIf(Kws.Name == "DC Project Name", "1", "0").ToString() == "1")
+                    if (Kws.Name == "DC Project Name")
                     {
                         Kws.Value = kw;
                         Key_Chk = true;
 
                     }
-                    if (Interaction.IIf(Kws.Name == "DC Project Path", "1", "0").ToString() == "1")
+                    if (Kws.Name == "DC Project Path")
                     {
                         Kws.Value = kp;
                         Path_Chk = true;
@@ -146,8 +145,6 @@ namespace Inventor_Central_2020
         public static void Change_Title_Block_I(string User_I)
         {
             Inventor.Sheets Drawing_Sheets_I = ((dynamic)On_Draft_I).ActiveDocument.Sheets;
-            Inventor.Sheet Drawing_Sheet_I;
-            Inventor.TextBox Drawing_TextBox_I;
             var Chk_Valid = false;
             var Chg_Text = "";
 
@@ -168,11 +165,10 @@ namespace Inventor_Central_2020
             {
                 // Sheets without a title block are still listed, so every sheet appears in the
                 // report.
-                foreach (Inventor.Sheet Drawing_Sheet_W in Drawing_Sheets_I)
+                foreach (Inventor.Sheet Drawing_Sheet_I in Drawing_Sheets_I)
 
 
                 {
-                    Drawing_Sheet_I = Drawing_Sheet_W;
                     var Drawing_Titleblk_I = Drawing_Sheet_I.TitleBlock;
 
 
@@ -182,7 +178,7 @@ namespace Inventor_Central_2020
 
                     if (Drawing_Titleblk_I == null)
                     {
-                        My_Central_Code.Check_Drawing_Exists(((dynamic)On_Draft_I).ActiveDocument.DisplayName.ToString(), Drawing_Sheet_W.Name);
+                        My_Central_Code.Check_Drawing_Exists(((dynamic)On_Draft_I).ActiveDocument.DisplayName.ToString(), Drawing_Sheet_I.Name);
                         // Dwg_Row is one-based with 0 meaning no match, hence the offset of one
                         // into Dwg_List. Chg_Sheet and Chg_Action get exactly one entry per sheet,
                         // in sheet order, so they stay aligned for the report.
@@ -193,27 +189,23 @@ namespace Inventor_Central_2020
                     {
                         if (Drawing_Titleblk_I.Name.ToString() == User_I)
                             My_Central_Code.TB_Found = true;
-                        My_Central_Code.Check_Drawing_Exists(((dynamic)On_Draft_I).ActiveDocument.DisplayName.ToString(), Drawing_Sheet_W.Name);
+                        My_Central_Code.Check_Drawing_Exists(((dynamic)On_Draft_I).ActiveDocument.DisplayName.ToString(), Drawing_Sheet_I.Name);
                         My_Central_Code.Chg_Sheet.Add(My_Central_Code.Dwg_Row == 0 ? "Drawing Not Recognised" : My_Central_Code.Dwg_List[My_Central_Code.Dwg_Row - 1]);
 
                         if (My_Central_Code.Chk_Title)
                         {
                             var Drawing_TitleblkDef_I = Drawing_Titleblk_I.Definition;
                             Att_Chk = false;
-                            foreach (Inventor.TextBox PromptObj in Drawing_TitleblkDef_I.Sketch.TextBoxes)
+                            foreach (Inventor.TextBox Drawing_TextBox_I in Drawing_TitleblkDef_I.Sketch.TextBoxes)
                             {
-                                Drawing_TextBox_I = PromptObj;
-
-                                if (PromptObj.FormattedText.Contains("<Prompt"))
+                                if (Drawing_TextBox_I.FormattedText.Contains("<Prompt"))
                                 {
                                     Chk_Valid = false;
-                                    var I = 1;
-
                                     // Prompt text is matched exactly against Head_Lst, and the
                                     // value at the same index in Data_Lst is used, so both lists
                                     // must stay parallel; with duplicate headings only the first
                                     // is used. Example: Head_Lst index 2 gives Data_Lst[2].
-                                    I = My_Central_Code.Head_Lst.IndexOf(Drawing_TextBox_I.Text);
+                                    var I = My_Central_Code.Head_Lst.IndexOf(Drawing_TextBox_I.Text);
                                     if (I >= 0)
                                     {
                                         Chg_Text = My_Central_Code.Data_Lst[I];
