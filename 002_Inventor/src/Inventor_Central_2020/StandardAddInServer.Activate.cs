@@ -36,12 +36,12 @@ namespace Inventor_Central_2020
             _UiEvents.OnResetRibbonInterface += UiEvents_OnResetRibbonInterface;
 
             // No icons: PictureDispConverter needs OleAut32.dll.
-            _SampleButton = InventorApplication.CommandManager.ControlDefinitions.AddButtonDefinition(
+            _DrawingCentralButton = InventorApplication.CommandManager.ControlDefinitions.AddButtonDefinition(
                 "Drawing" + "\n" + "Central", "Inventor_Central_2020:DrawingCentral", CommandTypesEnum.kNonShapeEditCmdType,
                 AddInClientID(), "This Application updates the Title Block text in ALL Sheets",
                 "Just 'Link' this Drawing to your choice of Drawing Register", null, null, ButtonDisplayEnum.kAlwaysDisplayText);
-            _SampleButton.OnExecute += SampleButton_OnExecute;
-            _SampleButton.OnHelp += ButtonDefinition_OnHelp;
+            _DrawingCentralButton.OnExecute += DrawingCentralButton_OnExecute;
+            _DrawingCentralButton.OnHelp += ButtonDefinition_OnHelp;
 
             if (FirstTime) AddToUserInterface();
 

@@ -26,11 +26,11 @@ namespace Inventor_Central_2020
             get { return _UiEvents; }
         }
 
-        private ButtonDefinition _SampleButton;
+        private ButtonDefinition _DrawingCentralButton;
 
-        private ButtonDefinition SampleButton
+        private ButtonDefinition DrawingCentralButton
         {
-            get { return _SampleButton; }
+            get { return _DrawingCentralButton; }
         }
 
         public Type xLoaded;
@@ -85,11 +85,11 @@ namespace Inventor_Central_2020
             _AppEvents.OnOpenDocument -= _OnOpenDocument;
             _AppEvents.OnQuit -= _OnQuit;
             _UiEvents.OnResetRibbonInterface -= UiEvents_OnResetRibbonInterface;
-            _SampleButton.OnExecute -= SampleButton_OnExecute;
-            _SampleButton.OnHelp -= ButtonDefinition_OnHelp;
+            _DrawingCentralButton.OnExecute -= DrawingCentralButton_OnExecute;
+            _DrawingCentralButton.OnHelp -= ButtonDefinition_OnHelp;
             _AppEvents = null;
             _UiEvents = null;
-            _SampleButton = null;
+            _DrawingCentralButton = null;
             InventorApplication = null;
         }
 
@@ -116,9 +116,9 @@ namespace Inventor_Central_2020
         {
             var DrawRibbon = InventorApplication.UserInterfaceManager.Ribbons["Drawing"];
 
-            var tab2 = DrawRibbon.RibbonTabs["id_TabPlaceViews"];
-            var panel2 = tab2.RibbonPanels.Add("Doc Control", "MySample", AddInClientID(), "", false);
-            var btnCtrl = panel2.CommandControls.AddButton(SampleButton, true, true, "", false);
+            var PlaceViewsTab = DrawRibbon.RibbonTabs["id_TabPlaceViews"];
+            var DocControlPanel = PlaceViewsTab.RibbonPanels.Add("Doc Control", "MySample", AddInClientID(), "", false);
+            DocControlPanel.CommandControls.AddButton(DrawingCentralButton, true, true, "", false);
         }
 
         private void UiEvents_OnResetRibbonInterface(NameValueMap Context)
@@ -126,7 +126,7 @@ namespace Inventor_Central_2020
             AddToUserInterface();
         }
 
-        private void SampleButton_OnExecute(NameValueMap Context)
+        private void DrawingCentralButton_OnExecute(NameValueMap Context)
         {
             My_Inventor_Code.Update_Inventor_TitleBlock();
         }
