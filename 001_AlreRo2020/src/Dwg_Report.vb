@@ -5,9 +5,8 @@
 Public Class Dwg_Report
     Private Sub Form_Dwg_Report_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Cur_item, Count As Integer
-        Dim Sht_No, Action2 As String
-        Dim bbb, s, y As Integer
-        Dim Act_List As Object
+        Dim Sht_No, Sheet_Txt As String
+        Dim Colon_Pos, s, y As Integer
         ' Only the codes A, B, I, R and S fill the list; any other Current_App leaves it empty and
         ' Label3 still reads "Report".
         If AlreRo_2020.My_Central_Code.Current_App = "A" Or AlreRo_2020.My_Central_Code.Current_App = "B" Then
@@ -28,24 +27,23 @@ Public Class Dwg_Report
             Label3.Text = AlreRo_2020.My_Central_Code.Tot_Cnt.ToString + " Total"
             Count = 0
             For Each Sht_No In AlreRo_2020.My_Central_Code.Chg_Sheet
-                Action2 = AlreRo_2020.My_Central_Code.Chg_Sheet(Count)
-                Act_List = AlreRo_2020.My_Central_Code.Chg_Action
-                Cur_item = Len(Action2)
-                bbb = 0
+                Sheet_Txt = AlreRo_2020.My_Central_Code.Chg_Sheet(Count)
+                Cur_item = Len(Sheet_Txt)
+                Colon_Pos = 0
                 Do While Cur_item > 0
-                    If Mid(Action2, Cur_item, 1) = ":" Then
-                        bbb = Cur_item
+                    If Mid(Sheet_Txt, Cur_item, 1) = ":" Then
+                        Colon_Pos = Cur_item
                     End If
                     Cur_item = Cur_item - 1
                 Loop
-                If bbb <> 0 Then
-                    Sht_No = Mid(Action2, 1, bbb - 1)
+                If Colon_Pos <> 0 Then
+                    Sht_No = Mid(Sheet_Txt, 1, Colon_Pos - 1)
                 End If
 
                 Chg_Report.Items.Add((Count + 1).ToString)
-                Chg_Report.Items(Count).SubItems.Add(Action2)
+                Chg_Report.Items(Count).SubItems.Add(Sheet_Txt)
                 ' Chg_Action is indexed in step with Chg_Sheet, so it must be at least as long.
-                Chg_Report.Items(Count).SubItems.Add(Act_List(Count))
+                Chg_Report.Items(Count).SubItems.Add(AlreRo_2020.My_Central_Code.Chg_Action(Count))
                 Count = Count + 1
             Next
         End If

@@ -1,3 +1,5 @@
+Imports AlreRo_2020.AlreRo_2020
+
 Public Class Free_Samples
 
     Private Sub Free_Samples_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -8,14 +10,14 @@ Public Class Free_Samples
     Private Sub Yes_2_Click(sender As Object, e As EventArgs) Handles Yes_2.Click
         ' Copying happens only while the "as supplied" box is ticked.
         If (CheckBox1.CheckState = CheckState.Checked) Then
-            Global.AlreRo_2020.AlreRo_2020.My_Central_Code.Give_Examples(TextBox12.Text)
+            My_Central_Code.Give_Examples(TextBox12.Text)
         Else
-            Global.AlreRo_2020.AlreRo_2020.My_Central_Code.Error_Msg("To proceed, you must agree to condition below :")
+            My_Central_Code.Error_Msg("To proceed, you must agree to condition below :")
         End If
     End Sub
 
     Private Sub No_2_Click(sender As Object, e As EventArgs) Handles No_2.Click
-        Global.AlreRo_2020.AlreRo_2020.My_Central_Code.Error_Msg("Action is Cancelled - No Examples have been Copied")
+        My_Central_Code.Error_Msg("Action is Cancelled - No Examples have been Copied")
     End Sub
     Private Sub New_Path_Click_1(sender As Object, e As EventArgs) Handles New_Path.Click
         ' Cancelling the folder browser keeps the current path.

@@ -30,7 +30,7 @@ Module My_Central_Code
     Public Xcl_Path, Xcl_Name, Xcl_Type, Xcl_Sheet, Title_Blk, New_DC As String
     Public Reg_DC, Pay_DC, Keyword, Keypath, Keyprfx, Err_Msg, Current_App As String
     Public Mod_Pth, Xpi_Date, Usr_Mail, Usr__SMS, Usr_Cont, Usr_Name As String
-    Public xpx, txt, Temp_Url, Temp_Post, Temp_Name, Temp_Path, Temp_pth, Temp_Env As String
+    Public Sample_Pth, txt, Temp_Url, Temp_Post, Temp_Name, Temp_Path, Temp_pth, Temp_Env As String
     Public Com_Code, Usr_Code, HardwareID, Temp_Reg As String
     Public Temp_Msg_A, Temp_Msg_I, Temp_CAD, Temp_Dir As String
     Public OK_Report As Object
@@ -104,8 +104,7 @@ Module My_Central_Code
             For Each c As Char In Temp_list
                 Tmp_Path = Tmp_Path.Replace(c.ToString(), "")
             Next
-            Dim i1 As Integer = New Integer()
-            i1 = 1
+            Dim i1 As Integer = 1
             Temp_Txt = ""
             ' A backslash followed by another is dropped, and one leading and one trailing
             ' backslash are then trimmed. "C:\Jobs\\A1\" becomes "C:\Jobs\A1".
@@ -354,8 +353,7 @@ Module My_Central_Code
             Dim Cell_Txt As String = Trim(Excel_Sht.Cells(i, 1).Value)
             Dwg_List.Add(If(Len(Cell_Txt) > 0, Cell_Txt, "null"))
         Next
-        Head_Cnt = Head_Lst.Count - 0
-        Head_Cnt = Head_Lst.Count - 0
+        Head_Cnt = Head_Lst.Count
     End Sub
 
     Public Sub Check_Drawing_Exists(ByVal User_File As String, ByVal User_Dwg As String)
@@ -717,7 +715,7 @@ Module My_Central_Code
     End Sub
 
     Public Sub Free_Sample()
-        xpx = Environment.GetEnvironmentVariable("UserProfile") & "\AlreRo"
+        Sample_Pth = Environment.GetEnvironmentVariable("UserProfile") & "\AlreRo"
         Dim Free_Msg As New Free_Samples
         By_Dialog = True
         Free_Msg.ShowDialog()
