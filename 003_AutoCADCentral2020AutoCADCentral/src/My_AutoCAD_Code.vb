@@ -87,8 +87,8 @@ Public Module My_AutoCAD_Code
             src.BeginInit()
             src.StreamSource = stream32
             src.EndInit()
-            btn.Image = CType(src, System.Windows.Media.ImageSource)
-            btn.LargeImage = CType(src, System.Windows.Media.ImageSource)
+            btn.Image = src
+            btn.LargeImage = src
             panelSrc.Title = "Doc Control"
             panel.Source = panelSrc
             ' This always switches to the first ribbon tab and appends a new panel, so each call
@@ -140,15 +140,15 @@ Public Module My_AutoCAD_Code
                     Dim myEnumerator As System.Collections.IDictionaryEnumerator =
                     ct.GetEnumerator()
                     While myEnumerator.MoveNext()
-                        Dim DIc_Rec = myEnumerator.Current()
+                        Dim Dic_Rec = myEnumerator.Current()
 
-                        If DIc_Rec.key = "DC Project Name" Then
+                        If Dic_Rec.key = "DC Project Name" Then
                             kwFound = True
-                            Keyword = DIc_Rec.Value
+                            Keyword = Dic_Rec.Value
                         End If
-                        If DIc_Rec.key = "DC Project Path" Then
+                        If Dic_Rec.key = "DC Project Path" Then
                             kpFound = True
-                            Keypath = DIc_Rec.Value
+                            Keypath = Dic_Rec.Value
                         End If
                     End While
                     ' A missing key is written with a placeholder, so later reads always find both
@@ -251,7 +251,7 @@ Public Module My_AutoCAD_Code
         End Using
     End Sub
     Public Sub Change_Title_Block_A(ByVal User_A)
-        Dim Ob1 As Object
+        Dim Blk_Rec As Object
         Dim Ed As Editor
 
         Doc = docMan.MdiActiveDocument
@@ -287,9 +287,9 @@ Public Module My_AutoCAD_Code
                         End If
                     Next
                     For Each btrId In bt
-                        Ob1 = tr.GetObject(btrId, OpenMode.ForRead)
-                        If Ob1.IsLayout Then
-                            Dim Layout_A As Layout = tr.GetObject(Ob1.LayoutId, OpenMode.ForWrite)
+                        Blk_Rec = tr.GetObject(btrId, OpenMode.ForRead)
+                        If Blk_Rec.IsLayout Then
+                            Dim Layout_A As Layout = tr.GetObject(Blk_Rec.LayoutId, OpenMode.ForWrite)
                             ' Model space is skipped. Only sheet layouts are checked against the
                             ' register and counted.
                             If Layout_A.LayoutName <> "Model" Then
@@ -310,14 +310,14 @@ Public Module My_AutoCAD_Code
                                     Chg_Sheet.Add(Dwg_List.Item(Dwg_Row - 1))
                                 End If
 
-                                For Each ObjId In Ob1
+                                For Each ObjId In Blk_Rec
                                     Dim entity1 As Entity = tr.GetObject(ObjId, OpenMode.ForRead)
                                     If TypeOf entity1 Is BlockReference Then
                                         Dim blkRef As BlockReference = entity1
                                         If blkRef.Name = User_A Then
                                             TB_Found = True
-                                            Dim CList2 As AttributeCollection = blkRef.AttributeCollection
-                                            For Each ObjId2 As ObjectId In CList2
+                                            Dim Att_Refs As AttributeCollection = blkRef.AttributeCollection
+                                            For Each ObjId2 As ObjectId In Att_Refs
 
                                                 Dim attRef As AttributeReference = tr.GetObject(ObjId2,
                                                                                             OpenMode.ForWrite)
